@@ -2,7 +2,7 @@
 ''' Every array below is zero-filled until SetWinkeyGlobals runs, so it must run before anything is
 ''' sent on the port.
 ''' </summary>
-Module WKGlobals
+Partial Module WKGlobals
     Public RX As String
 
     ''' <summary>

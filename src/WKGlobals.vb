@@ -3,10 +3,8 @@ Imports System
 ''' <summary>
 ''' Command byte sequences written to the serial port as raw bytes.
 ''' </summary>
-Module WKGlobals
+Partial Module WKGlobals
     Public AdminHostClose() As Byte = {Asc("~"), Asc("`"), Asc("$")}
-    Public AdminNull() As Byte = {Asc("^")}
-    Public AdminReset() As Byte = {Asc("#")}
     Public AdminTerminalMode() As Byte = {Asc("`"), Asc("V"), Asc("0")}
     Public AdminPowerDown() As Byte = {Asc("`"), Asc("K")}
 End Module
