@@ -4,7 +4,7 @@ Public Class frmWKTest
     ''' <summary>
     ''' WithEvents lets DataReceived use the Handles clause.
     ''' </summary>
-    Public WithEvents serialPort As New System.IO.Ports.SerialPort()
+    Public WithEvents serialPort As New PolledSerialPort()
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Get a list of serial port names.
