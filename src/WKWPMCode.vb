@@ -79,7 +79,7 @@ Module WKWPMCode
         HostSetUpSpeedPot(3) = &H0
         ' There is no Try in this routine, so a write failure goes straight to the caller and the
         ' speed writes below are skipped.
-        frmWKTest.serialPort.Write(HostSetUpSpeedPot, 0, 3)
+        frmWKTest.serialPort.Write(HostSetUpSpeedPot, 0, 4)
 
         ' Put WPM speed to zero
         HostSetWPMSpeed(1) = &H0
