@@ -1,0 +1,93 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once through its own Main on a thread of its own, joined to a socat pty
+''' pair: the program opens Port, and the tests play the keyer on the other end. The process
+''' needs the modem-line shim (stubs/modemlines.c) in LD_PRELOAD.
+''' </summary>
+Module Bench
+    Public ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wkbench" & Process.GetCurrentProcess().Id)
+    Public ReadOnly Port As String = IO.Path.Combine(Folder, "port")
+    Public Form As frmWKTest
+    Public Device As SerialPort
+    Private Socat As Process
+
+    Sub New()
+        IO.Directory.CreateDirectory(Folder)
+        ' socat ends when this process does and its standard input closes.
+        Socat = Process.Start(New ProcessStartInfo("sh", "-c 'socat PTY,link=" & Port & ",raw,echo=0 PTY,link=" & Folder & "/device,raw,echo=0 & cat; kill $!'") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        Do Until IO.File.Exists(Port) AndAlso IO.File.Exists(Folder & "/device")
+            Thread.Sleep(50)
+        Loop
+        Device = New SerialPort(Folder & "/device", 1200)
+        Device.Open()
+        Dim program As New Thread(Sub() WKDemoVBE.My.MyApplication.Main(New String() {}))
+        program.SetApartmentState(ApartmentState.STA)
+        program.IsBackground = True
+        program.Start()
+        Do While Form Is Nothing OrElse Not Form.IsHandleCreated
+            Thread.Sleep(50)
+            Form = Windows.Forms.Application.OpenForms.OfType(Of frmWKTest)().FirstOrDefault()
+        Loop
+    End Sub
+
+    Public Function OnForm(Of T)(ByVal read As Func(Of T)) As T
+        Return CType(Form.Invoke(read), T)
+    End Function
+
+    Public Sub OnForm(ByVal act As Action)
+        Form.Invoke(act)
+    End Sub
+
+    ''' <summary>Does act on the form and returns the bytes that reached the keyer, in hex.</summary>
+    Public Function Sent(ByVal act As Action) As String
+        Thread.Sleep(100)
+        Device.DiscardInBuffer()
+        OnForm(act)
+        Thread.Sleep(150)
+        Dim bytes(Device.BytesToRead - 1) As Byte
+        If bytes.Length > 0 Then Device.Read(bytes, 0, bytes.Length)
+        Return String.Join(" ", bytes.Select(Function(b) b.ToString("X2")))
+    End Function
+
+    Public Sub Reply(ParamArray bytes() As Byte)
+        Device.Write(bytes, 0, bytes.Length)
+    End Sub
+
+    Public Sub WaitFor(ByVal shown As Func(Of Boolean))
+        For i As Integer = 1 To 100
+            If OnForm(shown) Then Return
+            Thread.Sleep(50)
+        Next
+        Assert.True(OnForm(shown), "not shown within 5 seconds")
+    End Sub
+
+    ''' <summary>Does act on the form, closes the error box it shows, and says whether one came.</summary>
+    Public Function ErrorBox(ByVal act As Action) As Boolean
+        Dim done As IAsyncResult = Form.BeginInvoke(act)
+        For i As Integer = 1 To 100
+            Dim box As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().FirstOrDefault(Function(f) f IsNot Form)
+            If box IsNot Nothing Then
+                box.Invoke(Sub() box.Close())
+                Form.EndInvoke(done)
+                Return True
+            End If
+            Thread.Sleep(50)
+        Next
+        Form.EndInvoke(done)
+        Return False
+    End Function
+
+    Public Sub Connect()
+        If OnForm(Function() Form.btnConnect.Enabled) Then
+            Sent(Sub()
+                     Form.cbbCOMPorts.Text = Port
+                     Form.btnConnect.PerformClick()
+                 End Sub)
+        End If
+    End Sub
+
+    Public Sub Disconnect()
+        If OnForm(Function() Form.btnDisconnect.Enabled) Then OnForm(Sub() Form.btnDisconnect.PerformClick())
+    End Sub
+End Module
