@@ -25,14 +25,9 @@ Public Class HostTests
     Public Sub ReqStatusShowsTheDecodedStatus()
         Connect()
         Assert.Equal("15", Sent(Sub() Form.cmdGetDefaults.PerformClick()))
-        Reply(&HD4)
-        WaitFor(Function() Form.lblCWBusy.Text = "WK-Waiting  Key-Up  Sending-CW  PdlBrk-Clr  Buf-OK  ")
-        Assert.Equal(Color.LightSalmon, OnForm(Function() Form.lblCWBusy.BackColor))
+        Reply(&HC0)
+        WaitFor(Function() Form.lblCWBusy.Text = "WK-NoWait  Key-Up  Clear-CW  PdlBrk-Clr  Buf-OK  ")
         Assert.EndsWith("Status byte ", OnForm(Function() Form.txtDataReceived.Text))
-        Sent(Sub() Form.cmdGetDefaults.PerformClick())
-        Reply(&HCB)
-        WaitFor(Function() Form.lblCWBusy.Text = "WK-NoWait  Key-Dn  Clear-CW  PdlBrk-Set  Buf-Warn  ")
-        Assert.Equal(Color.White, OnForm(Function() Form.lblCWBusy.BackColor))
     End Sub
 
     <Fact>
@@ -43,10 +38,14 @@ Public Class HostTests
                    Form.txtDataReceived.Text = ""
                    Form.txtEchoedChars.Text = ""
                End Sub)
-        Reply(&H17, &H41, &H94, &HC4, &H5)
-        WaitFor(Function() Form.txtCmdReturn.Text = " 23  65  148  196  5 ")
+        Reply(&H17, &H41, &H94, &HD4, &H5)
+        WaitFor(Function() Form.txtCmdReturn.Text = " 23  65  148  212  5 ")
         Assert.Equal(" Version  23 " & vbCrLf & "A" & vbCrLf & "Speed Pot  20 " & vbCrLf & "Status byte ", OnForm(Function() Form.txtDataReceived.Text))
         Assert.Equal("A ", OnForm(Function() Form.txtEchoedChars.Text))
-        Assert.Equal("WK-NoWait  Key-Up  Sending-CW  PdlBrk-Clr  Buf-OK  ", OnForm(Function() Form.lblCWBusy.Text))
+        Assert.Equal("WK-Waiting  Key-Up  Sending-CW  PdlBrk-Clr  Buf-OK  ", OnForm(Function() Form.lblCWBusy.Text))
+        Assert.Equal(Color.LightSalmon, OnForm(Function() Form.lblCWBusy.BackColor))
+        Reply(&HCB)
+        WaitFor(Function() Form.lblCWBusy.Text = "WK-NoWait  Key-Dn  Clear-CW  PdlBrk-Set  Buf-Warn  ")
+        Assert.Equal(Color.White, OnForm(Function() Form.lblCWBusy.BackColor))
     End Sub
 End Class
