@@ -8,6 +8,7 @@
 Module Bench
     Public ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "wkbench" & Process.GetCurrentProcess().Id)
     Public ReadOnly Port As String = IO.Path.Combine(Folder, "port")
+    Private ReadOnly DeviceEnd As String = IO.Path.Combine(Folder, "device")
     Public Form As frmWKTest
     Public Device As SerialPort
     Private Socat As Process
@@ -15,11 +16,11 @@ Module Bench
     Sub New()
         IO.Directory.CreateDirectory(Folder)
         ' socat ends when this process does and its standard input closes.
-        Socat = Process.Start(New ProcessStartInfo("sh", "-c 'socat PTY,link=" & Port & ",raw,echo=0 PTY,link=" & Folder & "/device,raw,echo=0 & cat; kill $!'") With {.UseShellExecute = False, .RedirectStandardInput = True})
-        Do Until IO.File.Exists(Port) AndAlso IO.File.Exists(Folder & "/device")
+        Socat = Process.Start(New ProcessStartInfo("sh", "-c 'socat PTY,link=" & Port & ",raw,echo=0 PTY,link=" & DeviceEnd & ",raw,echo=0 & cat; kill $!'") With {.UseShellExecute = False, .RedirectStandardInput = True})
+        Do Until IO.File.Exists(Port) AndAlso IO.File.Exists(DeviceEnd)
             Thread.Sleep(50)
         Loop
-        Device = New SerialPort(Folder & "/device", 1200)
+        Device = New SerialPort(DeviceEnd, 1200)
         Device.Open()
         Dim program As New Thread(Sub() WKDemoVBE.My.MyApplication.Main(New String() {}))
         program.SetApartmentState(ApartmentState.STA)
