@@ -10,6 +10,8 @@ Module Bench
     Public ReadOnly Port As String = IO.Path.Combine(Folder, "port")
     Private ReadOnly DeviceEnd As String = IO.Path.Combine(Folder, "device")
     Public Form As frmWKTest
+    ''' <summary>Whether Disconnect was enabled once the form came up, before any test ran.</summary>
+    Public DisconnectEnabledAtStart As Boolean
     Public Device As SerialPort
     Private Socat As Process
 
@@ -30,6 +32,9 @@ Module Bench
             Thread.Sleep(50)
             Form = Windows.Forms.Application.OpenForms.OfType(Of frmWKTest)().FirstOrDefault()
         Loop
+        ' The form's thread can't read this module's fields until this constructor ends.
+        Dim shown As frmWKTest = Form
+        DisconnectEnabledAtStart = CBool(shown.Invoke(Function() shown.btnDisconnect.Enabled))
     End Sub
 
     Public Function OnForm(Of T)(ByVal read As Func(Of T)) As T
