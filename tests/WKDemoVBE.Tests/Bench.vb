@@ -50,7 +50,11 @@ Module Bench
         Thread.Sleep(100)
         Device.DiscardInBuffer()
         OnForm(act)
-        Thread.Sleep(150)
+        Dim waiting As Integer = -1
+        Do Until Device.BytesToRead = waiting
+            waiting = Device.BytesToRead
+            Thread.Sleep(150)
+        Loop
         Dim bytes(Device.BytesToRead - 1) As Byte
         If bytes.Length > 0 Then Device.Read(bytes, 0, bytes.Length)
         Return String.Join(" ", bytes.Select(Function(b) b.ToString("X2")))
