@@ -116,9 +116,9 @@ Partial Module WKGlobals
         ' HostGetSpeedPotVal(1) is never assigned here and stays zero.
         HostGetSpeedPotVal(0) = &H7
         HostBackspace(0) = &H8
-        HostBackspace(0) = &H0
+        HostBackspace(1) = &H0
         HostSetPinConfig(0) = &H9
-        HostSetPinConfig(0) = &H0
+        HostSetPinConfig(1) = &H0
         HostClearWKBuffer(0) = &HA
         HostKeyDown(0) = &HB
         HostKeyDown(1) = &H1
@@ -126,7 +126,7 @@ Partial Module WKGlobals
         HostKeyUp(1) = &H0
         HostSetHSCW(0) = &HC
         HostSetHSCW(1) = &HC
-        HostSetFarnsWPM(0) = &HC
+        HostSetFarnsWPM(0) = &HD
         HostSetFarnsWPM(1) = &HC
         HostSetWK2Mode(0) = &HE
         HostSetWK2Mode(1) = &H0
@@ -148,7 +148,7 @@ Partial Module WKGlobals
         HostLoadDefaults(15) = &H0
         HostSet1stExtension(0) = &H10
         HostSet1stExtension(1) = &H0
-        HostSetKeyCompenstaion(0) = &HA
+        HostSetKeyCompenstaion(0) = &H11
         HostSetKeyCompenstaion(1) = &H0
         HostNullCommand(0) = &H13
         HostNullCommand(1) = &H0
