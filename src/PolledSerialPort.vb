@@ -3,7 +3,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Mono never raises SerialPort.DataReceived, so this port watches its input while it is open and
-''' raises its own DataReceived once for each byte waiting. The handler reads one byte a call.
+''' raises its own DataReceived when bytes have come since it last looked, once for all of them.
 ''' </summary>
 Public Class PolledSerialPort
     Inherits SerialPort
@@ -17,15 +17,18 @@ Public Class PolledSerialPort
     End Sub
 
     Private Sub WatchInput()
+        Dim seen As Integer = 0
         Do
             Try
-                If IsOpen AndAlso BytesToRead > 0 Then
-                    ' The handler's Invoke returns after its byte is read.
+                Dim waiting As Integer = If(IsOpen, BytesToRead, 0)
+                If waiting > seen Then
                     RaiseEvent DataReceived(Me, Nothing)
-                    Continue Do
+                    waiting = BytesToRead
                 End If
+                seen = waiting
             Catch ex As Exception
                 ' The port closed or the form went away in the meantime.
+                seen = 0
             End Try
             Thread.Sleep(20)
         Loop

@@ -20,8 +20,11 @@ Public Class frmWKTest
 
     Private Sub DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles serialPort.DataReceived
         ' DataReceived runs on a worker thread, so the UI update is marshalled to the form's
-        ' thread. Invoke blocks this thread until updateTextBox returns.
-        txtDataReceived.Invoke(New myDelegate(AddressOf updateTextBox))
+        ' thread. Invoke blocks this thread until updateTextBox returns. One event can stand for
+        ' several bytes, and updateTextBox reads one, so it runs until none is left.
+        Do While serialPort.BytesToRead > 0
+            txtDataReceived.Invoke(New myDelegate(AddressOf updateTextBox))
+        Loop
     End Sub
 
     Delegate Sub myDelegate()
