@@ -5,6 +5,8 @@ Public Class frmWKTest
     ''' WithEvents lets DataReceived use the Handles clause.
     ''' </summary>
     Public WithEvents serialPort As New PolledSerialPort()
+    ' One font serves every byte shown in txtDataReceived.
+    Private ReadOnly receivedFont As New System.Drawing.Font("Garamond", 12, System.Drawing.FontStyle.Bold)
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Get a list of serial port names.
@@ -83,7 +85,7 @@ Public Class frmWKTest
 
         'write information into the receive window, not debug
         With txtDataReceived
-            .Font = New System.Drawing.Font("Garamond", 12, System.Drawing.FontStyle.Bold)
+            .Font = receivedFont
             .SelectionColor = System.Drawing.Color.Red
             .AppendText(bufferString)
             .ScrollToCaret()
