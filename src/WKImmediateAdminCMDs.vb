@@ -1,7 +1,7 @@
 Module WKImmediateAdminCMDs
     ''' <summary>
-    ''' Sends close, waits 100 ms, then sends open. The tone, speed and status steps run outside the
-    ''' Try, so they still run after an open error is shown.
+    ''' Sends close, waits 100 ms, then sends open. When the open cannot be sent, the error is shown
+    ''' and the tone, speed and status steps are skipped.
     ''' </summary>
     Public Sub HostOpen()
         ' This command is directly intepreted by the WInkey or the host
@@ -23,6 +23,7 @@ Module WKImmediateAdminCMDs
             System.Threading.Thread.Sleep(100) ' Wait for the WinKey to come up
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Exit Sub
         End Try
         InitToneAndPaddle()
         InitSpeedPotAndWPM()

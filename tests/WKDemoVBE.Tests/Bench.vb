@@ -72,20 +72,21 @@ Module Bench
         Assert.True(OnForm(shown), "not shown within 5 seconds")
     End Sub
 
-    ''' <summary>Does act on the form, closes the error box it shows, and says whether one came.</summary>
-    Public Function ErrorBox(ByVal act As Action) As Boolean
+    ''' <summary>Does act on the form, closes each error box it shows until it ends, and counts them.</summary>
+    Public Function ErrorBoxes(ByVal act As Action) As Integer
         Dim done As IAsyncResult = Form.BeginInvoke(act)
+        Dim closed As New List(Of Windows.Forms.Form)
         For i As Integer = 1 To 100
-            Dim box As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().FirstOrDefault(Function(f) f IsNot Form)
+            If done.IsCompleted Then Exit For
+            Dim box As Windows.Forms.Form = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().FirstOrDefault(Function(f) f IsNot Form AndAlso Not closed.Contains(f))
             If box IsNot Nothing Then
                 box.Invoke(Sub() box.Close())
-                Form.EndInvoke(done)
-                Return True
+                closed.Add(box)
             End If
             Thread.Sleep(50)
         Next
         Form.EndInvoke(done)
-        Return False
+        Return closed.Count
     End Function
 
     Public Sub Connect()

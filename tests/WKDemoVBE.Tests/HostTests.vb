@@ -14,6 +14,12 @@ Public Class HostTests
     End Sub
 
     <Fact>
+    Public Sub OpenWKWithThePortClosedShowsItsErrorsAndGoesNoFurther()
+        Disconnect()
+        Assert.Equal(2, ErrorBoxes(Sub() Form.cmdOpenHost.PerformClick()))
+    End Sub
+
+    <Fact>
     Public Sub GetPotShowsTheSpeedPot()
         Connect()
         Assert.Equal("07", Sent(Sub() Form.cmdGetPot.PerformClick()))

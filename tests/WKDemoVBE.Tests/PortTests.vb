@@ -19,7 +19,7 @@ Public Class PortTests
     Public Sub ConnectToAWrongPortShowsAnErrorAndFailedOpen()
         Disconnect()
         OnForm(Sub() Form.cbbCOMPorts.Text = Folder & "/none")
-        Assert.True(ErrorBox(Sub() Form.btnConnect.PerformClick()))
+        Assert.Equal(1, ErrorBoxes(Sub() Form.btnConnect.PerformClick()))
         Assert.Equal(Folder & "/none Failed Open.", OnForm(Function() Form.lblMessage.Text))
         Assert.True(OnForm(Function() Form.btnConnect.Enabled))
     End Sub
@@ -52,7 +52,7 @@ Public Class PortTests
     Public Sub SendWithThePortClosedShowsAnErrorAndKeepsTheText()
         Disconnect()
         OnForm(Sub() Form.txtDataToSend.Text = "test")
-        Assert.True(ErrorBox(Sub() Form.btnSend.PerformClick()))
+        Assert.Equal(1, ErrorBoxes(Sub() Form.btnSend.PerformClick()))
         Assert.Equal("test", OnForm(Function() Form.txtDataToSend.Text))
     End Sub
 End Class
