@@ -16,7 +16,7 @@ Partial Module WKGlobals
     Public AdminGetValues(1) As Byte
     Public AdminSetWK1Mode(1) As Byte
     Public AdminSetWK2Mode(1) As Byte
-    Public AdminDumpEPROM(1) As Byte
+    Public AdminDumpEEPROM(1) As Byte
     ''' <summary>
     ''' AdminNull is four bytes, all set to the same value.
     ''' </summary>
@@ -52,13 +52,13 @@ Partial Module WKGlobals
     ''' </summary>
     Public HostLoadDefaults(15) As Byte
     Public HostSet1stExtension(1) As Byte
-    Public HostSetKeyCompenstaion(1) As Byte
+    Public HostSetKeyCompensation(1) As Byte
     Public HostNullCommand(1) As Byte
     Public HostSetPaddleSwitchpoint(1) As Byte
     Public HostSoftwarePaddle(1) As Byte
     Public HostRequestWK2Status(1) As Byte
     Public HostPointerCommand(1) As Byte
-    Public HostSetDidDahRatio(1) As Byte
+    Public HostSetDitDahRatio(1) As Byte
 
     Public BuffPTTOnOff(1) As Byte
     Public BuffKeyDown(1) As Byte
@@ -89,8 +89,8 @@ Partial Module WKGlobals
         AdminSetWK1Mode(1) = &HA
         AdminSetWK2Mode(0) = &H0
         AdminSetWK2Mode(1) = &HB
-        AdminDumpEPROM(0) = &H0
-        AdminDumpEPROM(1) = &HC
+        AdminDumpEEPROM(0) = &H0
+        AdminDumpEEPROM(1) = &HC
         AdminNull(0) = &H11
         AdminNull(1) = &H11
         AdminNull(2) = &H11
@@ -148,8 +148,8 @@ Partial Module WKGlobals
         HostLoadDefaults(15) = &H0
         HostSet1stExtension(0) = &H10
         HostSet1stExtension(1) = &H0
-        HostSetKeyCompenstaion(0) = &H11
-        HostSetKeyCompenstaion(1) = &H0
+        HostSetKeyCompensation(0) = &H11
+        HostSetKeyCompensation(1) = &H0
         HostNullCommand(0) = &H13
         HostNullCommand(1) = &H0
         HostSetPaddleSwitchpoint(0) = &H12
@@ -160,8 +160,8 @@ Partial Module WKGlobals
         HostRequestWK2Status(1) = &H0
         HostPointerCommand(0) = &H16
         HostPointerCommand(1) = &H0
-        HostSetDidDahRatio(0) = &H17
-        HostSetDidDahRatio(1) = &HC
+        HostSetDitDahRatio(0) = &H17
+        HostSetDitDahRatio(1) = &HC
 
         BuffPTTOnOff(0) = &H18
         BuffPTTOnOff(1) = &H0

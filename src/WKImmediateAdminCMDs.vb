@@ -97,7 +97,7 @@ Module WKImmediateAdminCMDs
     Public Sub DumpEEPROM()
         ' Not fully tested - no reason to implement yet
         Try
-            frmWKTest.serialPort.Write(AdminDumpEPROM, 0, 2)
+            frmWKTest.serialPort.Write(AdminDumpEEPROM, 0, 2)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try

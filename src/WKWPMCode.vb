@@ -43,11 +43,11 @@ Module WKWPMCode
     End Sub
 #End Region
 
-#Region "' SetPPTLeadTail"
+#Region "' SetPTTLeadTail"
     '-------------------------------------------
-    '   SetPPTLeadTail
+    '   SetPTTLeadTail
     '-------------------------------------------
-    Public Sub SetPPTLeadTail()
+    Public Sub SetPTTLeadTail()
     End Sub
 #End Region
 
