@@ -26,7 +26,7 @@ Module WKWPMCode
         Try
             ' Sends bytes 0 and 1 only. The label is updated only if the write did not throw.
             frmWKTest.serialPort.Write(HostSetWPMSpeed, 0, 2)
-            frmWKTest.Label3.Text = Str(WPM)
+            frmWKTest.lblWPM.Text = Str(WPM)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
@@ -88,7 +88,7 @@ Module WKWPMCode
 
         ' Put WPM speed to 24 WPM
         HostSetWPMSpeed(1) = &H18
-        ' &H18 is 24 WPM, the same speed SetWPM gives for list index 4. Label3 is not updated
+        ' &H18 is 24 WPM, the same speed SetWPM gives for list index 4. lblWPM is not updated
         ' here.
         frmWKTest.serialPort.Write(HostSetWPMSpeed, 0, 2)
 

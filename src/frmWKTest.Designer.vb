@@ -39,7 +39,7 @@ Partial Class frmWKTest
         Me.Label2 = New System.Windows.Forms.Label
         Me.cbxPaddleOnly = New System.Windows.Forms.CheckBox
         Me.cbxWPM = New System.Windows.Forms.ComboBox
-        Me.Label3 = New System.Windows.Forms.Label
+        Me.lblWPM = New System.Windows.Forms.Label
         Me.cmdGetDefaults = New System.Windows.Forms.Button
         Me.lblCWBusy = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
@@ -226,14 +226,14 @@ Partial Class frmWKTest
         Me.cbxWPM.TabIndex = 23
         Me.cbxWPM.Text = "WPM"
         '
-        'Label3
+        'lblWPM
         '
-        Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(165, 62)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(43, 13)
-        Me.Label3.TabIndex = 24
-        Me.Label3.Text = "WPM->"
+        Me.lblWPM.AutoSize = True
+        Me.lblWPM.Location = New System.Drawing.Point(165, 62)
+        Me.lblWPM.Name = "lblWPM"
+        Me.lblWPM.Size = New System.Drawing.Size(43, 13)
+        Me.lblWPM.TabIndex = 24
+        Me.lblWPM.Text = "WPM->"
         '
         'cmdGetDefaults
         '
@@ -344,7 +344,7 @@ Partial Class frmWKTest
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.lblCWBusy)
         Me.Controls.Add(Me.cmdGetDefaults)
-        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.lblWPM)
         Me.Controls.Add(Me.cbxWPM)
         Me.Controls.Add(Me.cbxPaddleOnly)
         Me.Controls.Add(Me.Label2)
@@ -389,7 +389,7 @@ Partial Class frmWKTest
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cbxPaddleOnly As System.Windows.Forms.CheckBox
     Friend WithEvents cbxWPM As System.Windows.Forms.ComboBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblWPM As System.Windows.Forms.Label
     Friend WithEvents cmdGetDefaults As System.Windows.Forms.Button
     Friend WithEvents lblCWBusy As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label

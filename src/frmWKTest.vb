@@ -8,7 +8,7 @@ Public Class frmWKTest
     ' One font serves every byte shown in txtDataReceived.
     Private ReadOnly receivedFont As New System.Drawing.Font("Garamond", 12, System.Drawing.FontStyle.Bold)
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWKTest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Get a list of serial port names.
         Dim i As Integer
         ' Ports are listed only at load, so a port plugged in later does not appear until restart.

@@ -12,7 +12,7 @@ Public Class SettingsTests
         Connect()
         Sent(Sub() Form.cbxWPM.SelectedIndex = 0)
         Assert.Equal("02 18", Sent(Sub() Form.cbxWPM.SelectedIndex = 4))
-        Assert.Equal(" 24", OnForm(Function() Form.Label3.Text))
+        Assert.Equal(" 24", OnForm(Function() Form.lblWPM.Text))
     End Sub
 
     <Fact>
