@@ -46,9 +46,8 @@ Module WKComPortCode
             Thread.Sleep(400)
             HostClose()
             frmWKTest.serialPort.Write(AdminNull, 0, 4)
-            Dim microswitchStatus As Boolean
-            microswitchStatus = EchoAChar("W"c)
-            microswitchStatus = EchoAChar("K"c)
+            EchoAChar("W"c)
+            EchoAChar("K"c)
             ' Connect stays disabled until DisconnectPort enables it again.
             frmWKTest.btnConnect.Enabled = False
             frmWKTest.btnDisconnect.Enabled = True

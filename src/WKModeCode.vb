@@ -20,7 +20,6 @@ Module WKModeCode
         Dim KeyDown As Byte
         Dim Sending As Byte
         Dim PdlBrk As Byte
-        Dim D As Boolean = False
         Dim Msg As String = ""
         ' Stays white unless the sending bit is set.
         Dim myColor As Color = Color.White
@@ -59,7 +58,7 @@ Module WKModeCode
             Msg &= "Buf-Warn  "
         End If
 
-        D = TimedMessage(Msg, 1000, myColor)
+        TimedMessage(Msg, 1000, myColor)
     End Function
 
     ''' <summary>

@@ -100,8 +100,6 @@ Module WKWPMCode
     '   GetSpeedPot
     '----------------------------------------
     Public Sub GetSpeedPot()
-        Dim speedpot_val As Integer = 0
-
         '------------------------------------------
         ' Send the Get Speed Pot command; the reply
         '     is processed by the serial port receive handler.

@@ -34,12 +34,8 @@ Public Class frmWKTest
     Public Sub updateTextBox()
         'updates txtDataReceived as Data Comes in
         ' Declare all variables
-        Dim WKIsBusy As Boolean = False
         Dim result As Integer
         Dim bufferString As String = ""
-        Dim incomingByte As Byte = 0
-        Dim buffercounter As Integer = 0
-        Dim ventureIntoHostMode As Integer = 0
 
         ' Read the incoming byte from the serial port
         result = serialPort.ReadByte
@@ -79,7 +75,7 @@ Public Class frmWKTest
             If result <= &HDF Then
                 ' Is a Status Byte return
                 bufferString = vbCrLf & "Status byte "
-                WKIsBusy = WK2Status(CByte(result))
+                WK2Status(CByte(result))
             End If
         End If
 
